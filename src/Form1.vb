@@ -72,7 +72,8 @@ Public Class Form1
             Case "XLS"
                 Try
                     ' On success the table is appended to dsdaten and the method returns. On an
-                    ' exception the message is shown and execution falls through.
+                    ' exception the message is shown and False returned: the OleDb code below has no
+                    ' connection string to fall back on.
                     Dim excelLib As New XLSLib.clsXLSLib
                     Exceldata = excelLib.Get_Excel(file, True)
                     dsdaten.Tables.Add(Exceldata)
@@ -80,7 +81,7 @@ Public Class Form1
                 Catch ex As Exception
                     MsgBox(ex.Message)
                 End Try
-                Exit Select
+                Return False
             Case "XLSX"
                 Try
                     Dim excelLib As New XLSLib.clsXLSLib
@@ -90,7 +91,7 @@ Public Class Form1
                 Catch ex As Exception
                     MsgBox(ex.Message)
                 End Try
-                Exit Select
+                Return False
 
         End Select
 
