@@ -186,15 +186,10 @@ Public Class Form1
         OfficeVoralgeOwnerToolStripMenuItem.Enabled = False
         ' Processing is enabled only when the grid shows at least one row. The other workflow's
         ' menu is disabled so one table cannot be processed in the wrong mode.
-        If C1Daten.Splits(0).Rows.Count > 0 Then
-            VerarbeitenToolStripMenuItem1.Enabled = True
-        End If
+        VerarbeitenToolStripMenuItem1.Enabled = C1Daten.Splits(0).Rows.Count > 0
 
     End Sub
     Public Sub get_exceldata()
-        ' Clearing first makes Tables(0) the newly imported sheet, not a leftover from an earlier
-        ' import.
-        dsdaten.Tables.Clear()
         OpenFileDialog1.Filter = "Excel-Dateien (*.xlsx)|*.xlsx|Excel-Dateien (*.xls)|*.xls|CSV-Dateien (*.csv)|*.csv|Text-Dateien (*.txt)|*.txt|Alle Dateien (*.*)|*.*"
         ' Resetting the name lets a cancelled dialog be detected as an empty FileName.
         OpenFileDialog1.FileName = ""
@@ -202,6 +197,9 @@ Public Class Form1
         If OpenFileDialog1.FileName = "" Then
             Exit Sub
         End If
+        ' Clearing first makes Tables(0) the newly imported sheet, not a leftover from an earlier
+        ' import. A cancelled dialog keeps the earlier import.
+        dsdaten.Tables.Clear()
         FillDataTableFromText(OpenFileDialog1.FileName)
         ' With no table loaded, Tables(0) throws and the empty Catch skips the flag reset. The
         ' earlier results then stay in place.
@@ -221,8 +219,13 @@ Public Class Form1
     Private Sub VerarbeitenToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VerarbeitenToolStripMenuItem1.Click
         ' Every row is validated before any update. One bad row blocks the whole batch.
         For Each ro As DataRow In dsdaten.Tables(0).Rows
-            ' The first column holds the item number and the second the employee number. Both
-            ' convert implicitly to Integer, so a non-numeric cell throws.
+            ' The first column holds the item number and the second the employee number. A blank or
+            ' non-numeric cell fails the check, as it can't be converted to Integer.
+            If Not IsNumeric(ro(0)) Or Not IsNumeric(ro(1)) Then
+                Resulttext = Resulttext & vbCrLf & "Zeile " & (dsdaten.Tables(0).Rows.IndexOf(ro) + 1).ToString & " ohne gültige Nummer"
+                HasErrors = True
+                Continue For
+            End If
             check_doktyp(ro(0))
             Check_Ma(ro(1))
             If HasError = True Then
@@ -257,13 +260,16 @@ Public Class Form1
     Private Sub ExcelImportToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelImportToolStripMenuItem.Click
         get_exceldata()
         DokumenttypOwnerToolStripMenuItem.Enabled = False
-        If C1Daten.Splits(0).Rows.Count > 0 Then
-            VerarbeitenToolStripMenuItem2.Enabled = True
-        End If
+        VerarbeitenToolStripMenuItem2.Enabled = C1Daten.Splits(0).Rows.Count > 0
     End Sub
 
     Private Sub VerarbeitenToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VerarbeitenToolStripMenuItem2.Click
         For Each ro As DataRow In dsdaten.Tables(0).Rows
+            If Not IsNumeric(ro(0)) Or Not IsNumeric(ro(1)) Then
+                Resulttext = Resulttext & vbCrLf & "Zeile " & (dsdaten.Tables(0).Rows.IndexOf(ro) + 1).ToString & " ohne gültige Nummer"
+                HasErrors = True
+                Continue For
+            End If
             check_office_vorlage(ro(0))
             Check_Ma(ro(1))
             If HasError = True Then

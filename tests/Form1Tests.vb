@@ -39,7 +39,7 @@ Public Class Form1Tests
         Return String.Join(",", liste)
     End Function
 
-    Private Shared Function Importiert(ByVal datei As String, ByVal ParamArray zeilen()() As Integer) As Form1
+    Private Shared Function Importiert(ByVal datei As String, ByVal ParamArray zeilen()() As Object) As Form1
         Dim form As New Form1
         Dim dsdaten As DataSet = Feld(form, "dsdaten")
         If datei IsNot Nothing Then Aufrufen(form, "FillDataTableFromText", datei)
@@ -53,6 +53,20 @@ Public Class Form1Tests
         End If
         Return form
     End Function
+
+    ''' <summary>Clicks Dokumenttyp-Owner > Excel-Import; the file dialog is given datei, or cancelled for Nothing.</summary>
+    Private Shared Sub Importieren(ByVal form As Form1, ByVal datei As String)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f IsNot form)
+                                   If dialog Is Nothing Then Return
+                                   timer.Stop()
+                                   If datei IsNot Nothing Then Feld(form, "_OpenFileDialog1").FileName = datei
+                                   dialog.Close()
+                               End Sub
+        timer.Start()
+        Aufrufen(form, "ExcelImportToolStripMenuItem1_Click", form, EventArgs.Empty)
+    End Sub
 
     <Fact>
     Public Sub Start_zeigt_Menue_Grid_und_Resultat_und_Schliessen_schliesst()
@@ -87,28 +101,32 @@ Public Class Form1Tests
     <Fact>
     Public Sub Dokumenttyp_Verarbeiten_setzt_die_Owner()
         DatenbankFuellen()
-        Dim form = Importiert("owner.xlsx")
+        Dim form As New Form1
+        Importieren(form, "owner.xlsx")
+        Importieren(form, Nothing)
         Aufrufen(form, "VerarbeitenToolStripMenuItem1_Click", form, EventArgs.Empty)
         Assert.EndsWith("Update Dokumenttyp Nr: 2 durchgeführt" & vbCrLf & vbCrLf & "Verarbeitung durchgeführt.", Resultat(form))
         Assert.Equal("1:10,2:20", Owners("Dokumenttyp"))
+        Importieren(form, "owner.csv")
+        Assert.False(Feld(form, "_VerarbeitenToolStripMenuItem1").Enabled)
     End Sub
 
     <Fact>
     Public Sub Dokumenttyp_Verarbeiten_mit_Fehlern_aendert_nichts()
         DatenbankFuellen()
-        Dim form = Importiert(Nothing, {99, 10}, {1, 30})
+        Dim form = Importiert(Nothing, {99, 10}, {1, 30}, {2, DBNull.Value})
         Aufrufen(form, "VerarbeitenToolStripMenuItem1_Click", form, EventArgs.Empty)
         Assert.Equal(vbCrLf & "Dokumenttyp Nr: 99 nicht vorhanden" & vbCrLf & "Mitarbeiter Nr: 30 nicht vorhanden order inaktiv" &
-                     vbCrLf & vbCrLf & "Verarbeitung aufgrund von Fehlern nicht durchgeführt.", Resultat(form))
+                     vbCrLf & "Zeile 3 ohne gültige Nummer" & vbCrLf & vbCrLf & "Verarbeitung aufgrund von Fehlern nicht durchgeführt.", Resultat(form))
         Assert.Equal("1:,2:", Owners("Dokumenttyp"))
     End Sub
 
     <Fact>
     Public Sub Office_Vorlage_Verarbeiten_prueft_und_setzt_die_Owner()
         DatenbankFuellen()
-        Dim form = Importiert(Nothing, {99, 10})
+        Dim form = Importiert(Nothing, {99, 10}, {1, DBNull.Value})
         Aufrufen(form, "VerarbeitenToolStripMenuItem2_Click", form, EventArgs.Empty)
-        Assert.Contains("Office-Vorlage Nr: 99 nicht vorhanden", Resultat(form))
+        Assert.Contains("Office-Vorlage Nr: 99 nicht vorhanden" & vbCrLf & "Zeile 2 ohne gültige Nummer", Resultat(form))
         Assert.Equal("1:,2:", Owners("Officevorlage"))
         form = Importiert("owner.xls")
         Aufrufen(form, "VerarbeitenToolStripMenuItem2_Click", form, EventArgs.Empty)
