@@ -149,6 +149,16 @@ Public Class Form1
             HasError = True
         End If
     End Sub
+    ''' <summary>
+    ''' A row whose first or second cell is blank or not a number fails the whole run: it can't be
+    ''' converted to Integer for the other checks.
+    ''' </summary>
+    Public Function Check_Nummern(ByVal ro As DataRow) As Boolean
+        If IsNumeric(ro(0)) And IsNumeric(ro(1)) Then Return True
+        Resulttext = Resulttext & vbCrLf & "Zeile " & (dsdaten.Tables(0).Rows.IndexOf(ro) + 1).ToString & " ohne gültige Nummer"
+        HasErrors = True
+        Return False
+    End Function
     Public Sub Check_Ma(ByVal Manr As Integer)
         If db.Get_Mitarbeiter(Manr) = False Then
             ' Get_Mitarbeiter returning False covers both an unknown and an inactive employee.
@@ -219,13 +229,8 @@ Public Class Form1
     Private Sub VerarbeitenToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VerarbeitenToolStripMenuItem1.Click
         ' Every row is validated before any update. One bad row blocks the whole batch.
         For Each ro As DataRow In dsdaten.Tables(0).Rows
-            ' The first column holds the item number and the second the employee number. A blank or
-            ' non-numeric cell fails the check, as it can't be converted to Integer.
-            If Not IsNumeric(ro(0)) Or Not IsNumeric(ro(1)) Then
-                Resulttext = Resulttext & vbCrLf & "Zeile " & (dsdaten.Tables(0).Rows.IndexOf(ro) + 1).ToString & " ohne gültige Nummer"
-                HasErrors = True
-                Continue For
-            End If
+            ' The first column holds the item number and the second the employee number.
+            If Not Check_Nummern(ro) Then Continue For
             check_doktyp(ro(0))
             Check_Ma(ro(1))
             If HasError = True Then
@@ -265,11 +270,7 @@ Public Class Form1
 
     Private Sub VerarbeitenToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VerarbeitenToolStripMenuItem2.Click
         For Each ro As DataRow In dsdaten.Tables(0).Rows
-            If Not IsNumeric(ro(0)) Or Not IsNumeric(ro(1)) Then
-                Resulttext = Resulttext & vbCrLf & "Zeile " & (dsdaten.Tables(0).Rows.IndexOf(ro) + 1).ToString & " ohne gültige Nummer"
-                HasErrors = True
-                Continue For
-            End If
+            If Not Check_Nummern(ro) Then Continue For
             check_office_vorlage(ro(0))
             Check_Ma(ro(1))
             If HasError = True Then
