@@ -42,12 +42,10 @@ Public Class Form1
                 If oledbimport(file, "XLS") Then
                     dsdaten.Tables(0).TableName = "empfdatatable"
                 End If
-                Exit Select
             Case "XLSX"
                 If oledbimport(file, "XLSX") Then
                     dsdaten.Tables(0).TableName = "empfdatatable"
                 End If
-                Exit Select
 
         End Select
         ' CSV, TXT and other endings match neither test, so no table is added and dsdaten stays
