@@ -93,7 +93,7 @@ Public Class Form1
 
         End Select
 
-        Dim sCreater As String
+        Dim sConnectionError As String
         Try
 
             Try
@@ -102,7 +102,7 @@ Public Class Form1
                 Con.ConnectionString = sExcelConnectionString
                 Con.Open()
             Catch ex As Exception
-                sCreater = ex.Message
+                sConnectionError = ex.Message
             End Try
             Da = New System.Data.OleDb.OleDbDataAdapter(sExcelTable, Con)
             Da.Fill(Exceldata)
